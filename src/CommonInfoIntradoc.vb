@@ -78,7 +78,7 @@ Public Module CommonInfoIntradoc
         Dim intColumn As Integer = c.ColumnCount
         Dim intRow As Integer = c.RowCount
 
-        Dim myControls = From Control In c.Controls.Cast(Of Object)() Let ctrl = DirectCast(Control, Control)
+        Dim myControls = From Control In c.Controls.Cast(Of Object)() Let ctrl = DirectCast(Control, Control) Select ctrl
         Dim myType() As String = {"Button", "Label", "CheckBox", "TableLayoutPanel"}
         Dim myControlsToHandle As IEnumerable(Of Control) = From Ctrl In myControls Where myType.Contains(Ctrl.GetType().Name.ToString()) Select Ctrl
 

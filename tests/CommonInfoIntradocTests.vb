@@ -22,6 +22,20 @@ Public Class CommonInfoIntradocTests
     End Sub
 
     <Fact>
+    Public Sub FormTextsAreTheStoredOnesElseKeptInsideTableLayoutPanels()
+        Execute("REPLACE INTO PortalTopMessage VALUES ('000', 'ShowTree_Control', 'Button', 'btSelect', 'EN', 'Select'), " &
+                "('000', 'FrmPwd_Control', 'Label', 'Label1', 'EN', 'Your password:')")
+        Execute("DELETE FROM PortalTopMessage WHERE msg_Code IN ('btCancel', 'Label2')")
+        Dim tree As New ShowTree, pwd As New FrmPwd
+        CommonInfoIntradoc.TranslateFormV2(tree, db, "EN")
+        CommonInfoIntradoc.TranslateFormV2(pwd, db, "EN")
+        Assert.Equal("Select", Find(Of Button)(tree, "btSelect").Text)
+        Assert.Equal("Annuler", Find(Of Button)(tree, "btCancel").Text)
+        Assert.Equal("Your password:", Find(Of Label)(pwd, "Label1").Text)
+        Assert.Equal("Confirm Password :", Find(Of Label)(pwd, "Label2").Text)
+    End Sub
+
+    <Fact>
     Public Sub ResourceFilePathIsTheLibrarysFolder()
         Assert.Equal(AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar), CommonInfoIntradoc.getResourceFilePath())
     End Sub
