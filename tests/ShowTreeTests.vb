@@ -28,7 +28,8 @@ Public Class ShowTreeTests
 
     <Fact>
     Public Sub AffairIsSearchedWhenNoneIsGiven()
-        Execute("REPLACE INTO aff_Affair VALUES ('A77  ', 'Dupont')")
+        Execute("DELETE FROM aff_Affair")
+        Execute("INSERT INTO aff_Affair VALUES ('A77  ', 'Dupont'), ('A10', 'Martin')")
         Dim tree As New ShowTree
         WhenShown("FrmDbSearch", Sub(search)
                                      Find(Of TextBox)(search, "txtSearch").Text = "Dupont"
@@ -42,7 +43,7 @@ Public Class ShowTreeTests
     End Sub
 
     <Fact>
-    Public Sub CancelledSearchLeavesTheAffairEmptyAndTheTreeLoads()
+    Public Sub CancelledSearchLeavesTheAffairEmptyAndCancelClosesTheTree()
         Dim tree As New ShowTree
         Dim nodes = 0
         WhenShown("FrmDbSearch", Sub(search)
