@@ -101,8 +101,8 @@ Public Module CommonInfoIntradoc
     ''' <summary>
     ''' Childless controls of any type, text boxes included, get their text replaced. Parents
     ''' other than TableLayoutPanel are skipped along with all their children. Keys here use
-    ''' module FrmPwdControl, the full type name System.Windows.Forms.Label and an empty
-    ''' default.
+    ''' module FrmPwdControl, the full type name System.Windows.Forms.Label and the current
+    ''' text as the default.
     ''' </summary>
     Public Sub TranslateControls(ByVal controls As IEnumerable(Of Object), ByVal type As Type)
         For Each item As Control In controls.ToList
@@ -112,7 +112,7 @@ Public Module CommonInfoIntradoc
                     TranslateSubControlPanel(DirectCast(item, TableLayoutPanel))
                 End If
             Else
-                item.Text = TopMessageV2(_Db, _FormName & "Control", item.GetType().ToString(), item.Name, _Lg, "", "TopPortal")
+                item.Text = TopMessageV2(_Db, _FormName & "Control", item.GetType().ToString(), item.Name, _Lg, item.Text, "TopPortal")
             End If
 
         Next

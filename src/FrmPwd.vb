@@ -23,9 +23,8 @@ Public Class FrmPwd
     End Property
 
     Private Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
-        ' Both sides are trimmed for the check, but the untrimmed text is stored. So "abc "
-        ' matches "abc" and keeps its space, and two empty boxes pass.
-        If Trim(txtPwd.Text).Equals(Trim(txtPwdConfirm.Text)) Then
+        ' The texts must match as typed, spaces included, and are stored so. Two empty boxes pass.
+        If txtPwd.Text.Equals(txtPwdConfirm.Text) Then
             isPassword = True
             password = txtPwd.Text
             Me.Close()

@@ -85,6 +85,7 @@ Public Class ShowTree
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 aff_code = frm.result("aff_Code").Trim
             End If
+            frm.Dispose()
         End If
 
         ' FillTree must run before BuildTree, which binds whatever _dsTree holds at that moment.
@@ -138,6 +139,7 @@ Public Class ShowTree
         Dim pwd As New FrmPwd
         AddHandler pwd.FormClosing, AddressOf closingpwd
         pwd.ShowDialog()
+        pwd.Dispose()
     End Sub
     Private Sub closingpwd(sender As Object, e As FormClosingEventArgs)
         Dim frm As FrmPwd = CType(sender, FrmPwd)
@@ -151,6 +153,8 @@ Public Class ShowTree
     Private Sub btSelect_Click(sender As Object, e As EventArgs) Handles btSelect.Click
         ' The trailing backslash makes FullPath end in a separator; e.g. pathRoot "C:\Docs",
         ' aff_code "A12" and node path "Contrats\2019" give "C:\Docs\A12\Contrats\2019\".
+        ' With no folder in the tree there is nothing to select, and the dialog stays open.
+        If TrvFolders.SelectedNode Is Nothing Then Return
         PathFolder = String.Format("{0}\", TrvFolders.SelectedNode.FullPath)
         DialogResult = Windows.Forms.DialogResult.OK
         Close()

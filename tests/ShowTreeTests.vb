@@ -27,6 +27,20 @@ Public Class ShowTreeTests
     End Sub
 
     <Fact>
+    Public Sub SelectWithNoFolderKeepsTheTreeOpen()
+        Execute("DELETE FROM idt_Tree")
+        Dim tree As New ShowTree With {.aff_code = "A12"}
+        Dim stillOpen = False
+        WhenShown("ShowTree", Sub(form)
+                                  Find(Of Button)(form, "btSelect").PerformClick()
+                                  stillOpen = form.Visible
+                                  Find(Of Button)(form, "btCancel").PerformClick()
+                              End Sub)
+        Assert.Equal(DialogResult.Cancel, tree.ShowDialog())
+        Assert.True(stillOpen)
+    End Sub
+
+    <Fact>
     Public Sub AffairIsSearchedWhenNoneIsGiven()
         Execute("DELETE FROM aff_Affair")
         Execute("INSERT INTO aff_Affair VALUES ('A77  ', 'Dupont'), ('A10', 'Martin')")
@@ -65,7 +79,7 @@ Public Class ShowTreeTests
         WhenShown("ShowTree", Sub(form)
                                   WhenShown("FrmPwd", Sub(pwd)
                                                           Find(Of TextBox)(pwd, "txtPwd").Text = "secret "
-                                                          Find(Of TextBox)(pwd, "txtPwdConfirm").Text = "secret"
+                                                          Find(Of TextBox)(pwd, "txtPwdConfirm").Text = "secret "
                                                           Find(Of Button)(pwd, "btSave").PerformClick()
                                                       End Sub)
                                   Find(Of Button)(form, "BtPassword").PerformClick()
