@@ -3,9 +3,6 @@ Imports Microsoft.Practices.EnterpriseLibrary.Data
 Imports Microsoft.Practices.EnterpriseLibrary.Data.Sql
 
 #Disable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
-#Disable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
-#Disable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
-#Disable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
 ''' <summary>
 ''' Holds one lazily created database object that the whole library shares.
 ''' </summary>
@@ -40,7 +37,4 @@ Module Common
     End Property
 
 End Module
-#Enable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
-#Enable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
-#Enable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
 #Enable Warning BC42105 ' La fonction ne se termine pas par une instruction de retour
