@@ -21,35 +21,19 @@ Public Module CommonInfoIntradoc
         Try
             _Db = db
             _Lg = lg
-            Dim tmp As String = String.Empty
-            Try
-
-            Catch ex As Exception
-
-            End Try
-
-            If tmp Is String.Empty Then
-
-                Dim con As New SqlConnection
-                Dim cmd As New SqlCommand
-                Dim sqlDbStoredProcCmd As SqlCommand
-                Dim result As Object
-                Dim strSql As String = "[dbo].[sp_PortalTopMessage]"
-                sqlDbStoredProcCmd = _Db.GetStoredProcCommand(strSql)
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@AppCode", DbType.String, "000")
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@cModule", DbType.String, appModule)
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@cType", DbType.String, type)
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@cCode", DbType.String, code)
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@cLg", DbType.String, lg)
-                _Db.AddInParameter(sqlDbStoredProcCmd, "@default", DbType.String, value)
-                result = _Db.ExecuteScalar(sqlDbStoredProcCmd)
-                tmp = result.ToString
-                Return tmp
-            Else
-                Return tmp
-            End If
+            Dim sqlDbStoredProcCmd As SqlCommand
+            Dim result As Object
+            Dim strSql As String = "[dbo].[sp_PortalTopMessage]"
+            sqlDbStoredProcCmd = _Db.GetStoredProcCommand(strSql)
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@AppCode", DbType.String, "000")
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@cModule", DbType.String, appModule)
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@cType", DbType.String, type)
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@cCode", DbType.String, code)
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@cLg", DbType.String, lg)
+            _Db.AddInParameter(sqlDbStoredProcCmd, "@default", DbType.String, value)
+            result = _Db.ExecuteScalar(sqlDbStoredProcCmd)
+            Return result.ToString
         Catch ex As Exception
-            Dim sw As New StringWriter()
             Dim sError As String = String.Format(" {0} : {1}     -      {2} ", ex.Message, Now.ToString("dd/MM/yy HH:mm:ss"), ex.StackTrace)
             ' The box is modal, so the log entry is written only after the user dismisses it.
             MessageBox.Show(sError)
@@ -75,22 +59,18 @@ Public Module CommonInfoIntradoc
     ''' current text as the default.
     ''' </summary>
     Public Sub TranslateSubControlPanel(ByVal c As TableLayoutPanel)
-        Dim intColumn As Integer = c.ColumnCount
-        Dim intRow As Integer = c.RowCount
-
-        Dim myControls = From Control In c.Controls.Cast(Of Object)() Let ctrl = DirectCast(Control, Control) Select ctrl
+        Dim myControls = c.Controls.Cast(Of Control)()
         Dim myType() As String = {"Button", "Label", "CheckBox", "TableLayoutPanel"}
-        Dim myControlsToHandle As IEnumerable(Of Control) = From Ctrl In myControls Where myType.Contains(Ctrl.GetType().Name.ToString()) Select Ctrl
+        Dim myControlsToHandle As IEnumerable(Of Control) = From Ctrl In myControls Where myType.Contains(Ctrl.GetType().Name) Select Ctrl
 
         For Each control As Control In myControlsToHandle
-            If myType.Contains(control.GetType().Name.ToString()) Then
-                Dim po As TableLayoutPanelCellPosition = c.GetCellPosition(control)
+            If myType.Contains(control.GetType().Name) Then
                 ' A TableLayoutPanel without children falls through and gets its own text
                 ' translated.
                 If control.HasChildren And control.GetType().Name = "TableLayoutPanel" Then
                     TranslateSubControlPanel(DirectCast(control, TableLayoutPanel))
                 Else
-                    control.Text = TopMessageV2(_Db, _FormName & "_Control", control.GetType().Name.ToString(), control.Name, _Lg, control.Text)
+                    control.Text = TopMessageV2(_Db, _FormName & "_Control", control.GetType().Name, control.Name, _Lg, control.Text)
                 End If
             End If
         Next
@@ -131,7 +111,6 @@ Public Module CommonInfoIntradoc
             Dim sResourceFilePath As String = Path.GetDirectoryName(assemblyPath)
             Return sResourceFilePath
         Catch ex As Exception
-            Dim sw As New StringWriter()
             Dim sError As String = String.Format(" {0} : {1}     -      {2} ", ex.Message, Now.ToString("dd/MM/yy HH:mm:ss"), ex.StackTrace)
             Dim journal = New Microsoft.VisualBasic.Logging.Log
             journal.WriteEntry(sError)
